@@ -1,0 +1,72 @@
+Option Explicit On 
+
+Imports System.Web
+Imports System.Web.SessionState
+
+''' <summary>
+''' ASP.NET binds these handlers by their names, so renaming one silently unhooks it. Every handler
+''' is empty, so startup, sessions, authentication and errors get the default handling.
+''' </summary>
+Public Class [Global]
+    Inherits System.Web.HttpApplication
+
+#Region " Component Designer Generated Code "
+
+    'Required by the Component Designer
+    Private components As System.ComponentModel.IContainer
+
+    ''' <summary>
+    ''' The designer expects InitializeComponent to run from here, before any handler fires.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Component Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container
+    End Sub
+
+#End Region
+
+    Sub Application_Start(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires when the application is started
+
+    End Sub
+
+    Sub Session_Start(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires when the session is started
+
+    End Sub
+
+    Sub Application_BeginRequest(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires at the beginning of each request
+
+    End Sub
+
+    Sub Application_AuthenticateRequest(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires upon attempting to authenticate the use
+
+    End Sub
+
+    Sub Application_Error(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires when an error occurs
+
+    End Sub
+
+    Sub Session_End(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires when the session ends
+
+    End Sub
+
+    Sub Application_End(ByVal sender As Object, ByVal e As EventArgs)
+        ' Fires when the application ends
+
+    End Sub
+
+End Class
