@@ -17,7 +17,7 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        For Each ci As CultureInfo In CultureInfo.GetCultures(CultureTypes.InstalledWin32Cultures)
+        For Each ci As CultureInfo In CultureInfo.GetCultures(CultureTypes.AllCultures)
             lb1.Items.Add(ci.Name)
         Next
     End Sub

@@ -34,7 +34,7 @@ Public Class parentForm
     End Sub
 
     Private Sub showChild2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles showChild2.Click
-        Dim childForm As New child2
+        Dim childForm As New secondForm
         ' The parent has IsMdiContainer set, which MdiParent requires; setting it before Show
         ' opens the child inside the parent.
         childForm.MdiParent = Me
