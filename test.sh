@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # The one test command: installs what is missing, builds every part, starts an X display (when
-# none is set), the SQL Server stand-in and the web host, runs all tests, then stops what it started.
+# none is set), the SQL Server stand-in and the web host, runs all tests, then stops them.
 set -eu -o pipefail
 cd "$(dirname "$0")"
 ./setup.sh
@@ -11,8 +11,13 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:97
   for _ in $(seq 50); do [ -e /tmp/.X11-unix/X97 ] && break; sleep 0.1; done
 fi
-cleanup() { [ -z "$started_x" ] || kill "$started_x" 2>/dev/null || true; }
+export NTLM_USER_FILE="$PWD/stubs/sqlserver/ntlm_user"
+cleanup() {
+  stubs/sqlserver/stop.sh
+  [ -z "$started_x" ] || kill "$started_x" 2>/dev/null || true
+}
 trap cleanup EXIT
+stubs/sqlserver/start.sh
 status=0
 for t in tests/CSTests tests/VBTests; do
   dotnet test "$t" -nologo 2>&1 | tee -a /tmp/test-output.$$ || status=1

@@ -165,11 +165,12 @@ Partial Public Class Form1
         Dim ds As New DataSet("Customers")
         cmd.Fill(ds, "Customers")
         With ComboBox2
-            .DataSource = ds.Tables("Customers")
             .DisplayMember = "CustomerID"
             .ValueMember = "CustomerID"
-            ' Setting index 0 raises ComboBox2_SelectedIndexChanged, which filters the grid to the
-            ' first customer. An empty Customers table makes index 0 out of range.
+            ' Binding selects index 0 and raises ComboBox2_SelectedIndexChanged, which filters the
+            ' grid to the first customer; DisplayMember is set first, so that ComboBox2.Text already
+            ' holds a CustomerID. An empty Customers table makes index 0 out of range.
+            .DataSource = ds.Tables("Customers")
             .SelectedIndex = 0
         End With
     End Sub
