@@ -13,11 +13,13 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 export NTLM_USER_FILE="$PWD/stubs/sqlserver/ntlm_user"
 cleanup() {
+  webhost/stop.sh
   stubs/sqlserver/stop.sh
   [ -z "$started_x" ] || kill "$started_x" 2>/dev/null || true
 }
 trap cleanup EXIT
 stubs/sqlserver/start.sh
+webhost/start.sh
 status=0
 for t in tests/CSTests tests/VBTests; do
   dotnet test "$t" -nologo 2>&1 | tee -a /tmp/test-output.$$ || status=1

@@ -1,0 +1,1 @@
+<%@ Application Inherits="DataAccessWeb_VB.Global" %>

@@ -1,0 +1,1 @@
+<%@ Application Inherits="firstService_vb.Global" %>

@@ -1,0 +1,1 @@
+<%@ WebService Class="firstService_vb.Service1" %>

@@ -1,0 +1,1 @@
+<%@ Application Inherits="HelloWeb_vb.Global" %>
