@@ -37,7 +37,7 @@ Partial Class TestXMLSchema
         Me.DataGrid1.Location = New System.Drawing.Point(8, 52)
         Me.DataGrid1.Name = "DataGrid1"
         Me.DataGrid1.Size = New System.Drawing.Size(412, 212)
-        Me.DataGrid1.TabIndex = 0
+        Me.DataGrid1.TabIndex = 1
         '
         'LoadXMLFile
         '
@@ -45,7 +45,7 @@ Partial Class TestXMLSchema
         Me.LoadXMLFile.Location = New System.Drawing.Point(8, 8)
         Me.LoadXMLFile.Name = "LoadXMLFile"
         Me.LoadXMLFile.Size = New System.Drawing.Size(172, 32)
-        Me.LoadXMLFile.TabIndex = 1
+        Me.LoadXMLFile.TabIndex = 0
         Me.LoadXMLFile.Text = "Load XML File"
         '
         'DisplaySchema
