@@ -21,7 +21,7 @@ namespace SqlServerStandIn
 {
 	static class Program
 	{
-		// Where MariaDB listens; start.sh passes it as the first argument.
+		// Where MariaDB listens (as start.sh starts it); a first argument replaces it.
 		internal static string MariaDb = "Server=127.0.0.1;Port=3307;User ID=root;Password=;AllowUserVariables=true";
 
 		static void Main(string[] args)

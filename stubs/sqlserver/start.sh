@@ -17,7 +17,7 @@ mariadbd --no-defaults --datadir="$run/data" --socket="$run/mysqld.sock" --pid-f
 for _ in $(seq 100); do [ -S "$run/mysqld.sock" ] && break; sleep 0.2; done
 for f in "$top"/database/*.sql; do mariadb --socket="$run/mysqld.sock" -u root < "$f"; done
 dotnet build "$here/SqlServerStandIn.csproj" -nologo -v q >"$run/build.log" || { cat "$run/build.log"; exit 1; }
-nohup mono "$here/bin/SqlServerStandIn.exe" "Server=127.0.0.1;Port=3307;User ID=root;Password=" >"$run/standin.log" 2>&1 &
+nohup mono "$here/bin/SqlServerStandIn.exe" >"$run/standin.log" 2>&1 &
 echo $! > "$run/standin.pid"
 for _ in $(seq 100); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && exit 0; sleep 0.2; done
 echo "the SQL Server stand-in did not start; see $run/standin.log" >&2
