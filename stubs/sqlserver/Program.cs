@@ -72,7 +72,6 @@ namespace SqlServerStandIn
 		readonly NetworkStream stream;
 		MySqlConnection db;
 		int packetSize = 4096;
-		byte[] tdsVersion = { 0x71, 0x00, 0x00, 0x01 };
 
 		public Session(TcpClient client)
 		{
@@ -93,7 +92,7 @@ namespace SqlServerStandIn
 					{
 						case 0x12: PreLogin(reply); break;
 						case 0x10: Login(message, reply); break;
-						case 0x01: Batch(Encoding.Unicode.GetString(message, BitConverter.ToInt32(message, 0), message.Length - BitConverter.ToInt32(message, 0)), reply); break;
+						case 0x01: Batch(message, reply); break;
 						case 0x03: Rpc(message, reply); break;
 						case 0x06: reply.Done(0xFD, 0x20, 0, 0); break;
 						default: reply.Error(50000, "Request type " + type + " is not supported by the stand-in"); reply.Done(0xFD, 0x02, 0, 0); break;
@@ -164,7 +163,6 @@ namespace SqlServerStandIn
 
 		void Login(byte[] m, Writer w)
 		{
-			Array.Reverse(tdsVersion = m.Skip(4).Take(4).ToArray());
 			int size = BitConverter.ToInt32(m, 8);
 			if (size >= 512 && size <= 32767) packetSize = size;
 			string database = Encoding.Unicode.GetString(m, BitConverter.ToUInt16(m, 68), BitConverter.ToUInt16(m, 70) * 2);
@@ -192,7 +190,7 @@ namespace SqlServerStandIn
 			w.EnvChange(4, packetSize.ToString(), "4096");
 			var ack = new Writer();
 			ack.Byte(1);
-			ack.Bytes(tdsVersion);
+			ack.Bytes(m.Skip(4).Take(4).Reverse().ToArray());
 			ack.BVarChar("Microsoft SQL Server");
 			ack.Bytes(new byte[] { 8, 0, 0, 194 });
 			w.Byte(0xAD);
@@ -201,9 +199,11 @@ namespace SqlServerStandIn
 			w.Done(0xFD, 0, 0, 0);
 		}
 
-		void Batch(string sql, Writer w)
+		// SQL batch: ALL_HEADERS, then the SQL text.
+		void Batch(byte[] m, Writer w)
 		{
-			Execute(sql, new List<MySqlParameter>(), CommandType.Text, w, 0xFD);
+			int headers = BitConverter.ToInt32(m, 0);
+			Execute(Encoding.Unicode.GetString(m, headers, m.Length - headers), new List<MySqlParameter>(), CommandType.Text, w, 0xFD);
 		}
 
 		// RPC: sp_executesql (by name or as procedure id 10) runs its statement with its

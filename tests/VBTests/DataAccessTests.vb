@@ -13,12 +13,28 @@ Public Class DataAccessTests
         Return CType(CType(list, Object).Items, IList).Cast(Of Object)().Select(Function(i) list.GetItemText(i)).ToArray()
     End Function
 
+    Private Sub Tab(ByVal form As Object, ByVal index As Integer)
+        CType(Ctl(form, "TabControl1"), TabControl).SelectedIndex = index
+    End Sub
+
+    ''' <summary>
+    ''' The names that Using a DataReader lists, clicked on the first tab.
+    ''' </summary>
+    Private Function AuthorNames(ByVal form As Object) As String()
+        Tab(form, 0)
+        Click(form, "UseDataReader")
+        Return Items(CType(Ctl(form, "ListBox1"), ListBox))
+    End Function
+
+    Private Function Labels(ByVal form As Object) As String()
+        Return {Ctl(form, "Label1").Text, Ctl(form, "Label2").Text, Ctl(form, "Label3").Text}
+    End Function
+
     <Fact>
     Public Sub UsingADataReaderListsEveryAuthorAsLastFirstSorted()
         Using form = Shown()
-            Click(form, "UseDataReader")
-            Click(form, "UseDataReader")
-            Dim names = Items(CType(Ctl(form, "ListBox1"), ListBox))
+            AuthorNames(form)
+            Dim names = AuthorNames(form)
             Assert.Equal(names.OrderBy(Function(n) n, StringComparer.CurrentCulture), names)
             Assert.Equal({"Adler, Ruth", "Baxter, Ivan", "Moreno, Luis", "Walker, Nora"}, names.Where(Function(n) {"Adler", "Baxter", "Moreno", "Walker"}.Contains(n.Split(","c)(0))))
         End Using
@@ -36,12 +52,12 @@ Public Class DataAccessTests
 
             checkedList.SetItemChecked(1, True)
             checkedList.SelectedIndex = 1
-            Assert.Equal({"CheckedListBox1_SelectedIndexChanged", once(1), "Checked = True"}, {Ctl(form, "Label1").Text, Ctl(form, "Label2").Text, Ctl(form, "Label3").Text})
+            Assert.Equal({"CheckedListBox1_SelectedIndexChanged", once(1), "Checked = True"}, Labels(form))
 
-            Click(form, "UseDataReader")
+            AuthorNames(form)
             Dim list = CType(Ctl(form, "ListBox1"), ListBox)
             list.SelectedIndex = 2
-            Assert.Equal({"ListBox1_SelectedIndexChanged", CStr(list.Items(2)), "2"}, {Ctl(form, "Label1").Text, Ctl(form, "Label2").Text, Ctl(form, "Label3").Text})
+            Assert.Equal({"ListBox1_SelectedIndexChanged", CStr(list.Items(2)), "2"}, Labels(form))
         End Using
     End Sub
 
@@ -72,7 +88,7 @@ Public Class DataAccessTests
     <Fact>
     Public Sub DataGridBindingTabLoadsOrdersFilteredToTheChosenCustomer()
         Using form = Shown()
-            CType(Ctl(form, "TabControl1"), TabControl).SelectedIndex = 1
+            Tab(form, 1)
             Dim grid = CType(Ctl(form, "DataGrid1"), DataGrid)
             Dim combo = CType(Ctl(form, "ComboBox2"), ComboBox)
             Assert.Equal({"ACMEC", "BLUEB", "CEDAR", "DUNEM"}, Items(combo))
@@ -88,7 +104,7 @@ Public Class DataAccessTests
     Public Sub AddNewRecordAddsTheAuthorOnceThenShowsTheServerError()
         Using form = Shown()
             Dim id = "9" & Now.ToString("HHmmssfff").Substring(0, 2) & "-" & Now.ToString("ss-ffff")
-            CType(Ctl(form, "TabControl1"), TabControl).SelectedIndex = 2
+            Tab(form, 2)
             Dim values = {id, "Test", "Writer", "000 555-0000", "1 Test St.", "Testville", "TX", "75001"}
             For i = 0 To 7
                 Ctl(form, "TextBox" & (i + 1)).Text = values(i)
@@ -96,23 +112,19 @@ Public Class DataAccessTests
             Assert.Equal({"Record Added"}, Answering(Sub() Click(form, "AddAuthor")))
             Dim second = Answering(Sub() Click(form, "AddAuthor"))
             Assert.Contains("Duplicate entry '" & id & "'", second.Single())
-            CType(Ctl(form, "TabControl1"), TabControl).SelectedIndex = 0
-            Click(form, "UseDataReader")
-            Assert.Contains("Writer, Test", Items(CType(Ctl(form, "ListBox1"), ListBox)))
+            Assert.Contains("Writer, Test", AuthorNames(form))
         End Using
     End Sub
 
     <Fact>
     Public Sub DoNonQueryDeletesEveryAuthorNamedSmith()
         Using form = Shown()
-            CType(Ctl(form, "TabControl1"), TabControl).SelectedIndex = 2
+            Tab(form, 2)
             Ctl(form, "TextBox1").Text = "8" & Now.ToString("ss-ff-ffff").Substring(1)
             Ctl(form, "TextBox3").Text = "Smith"
             Answering(Sub() Click(form, "AddAuthor"))
             form.DoNonQuery()
-            CType(Ctl(form, "TabControl1"), TabControl).SelectedIndex = 0
-            Click(form, "UseDataReader")
-            Dim names = Items(CType(Ctl(form, "ListBox1"), ListBox))
+            Dim names = AuthorNames(form)
             Assert.DoesNotContain(names, Function(n) n.StartsWith("Smith,"))
             Assert.Contains("Walker, Nora", names)
         End Using
@@ -121,7 +133,7 @@ Public Class DataAccessTests
     <Fact>
     Public Sub Button1BindsTheFirstCustomerToThreeBoxes()
         Using form = Shown()
-            CType(Ctl(form, "TabControl1"), TabControl).SelectedIndex = 2
+            Tab(form, 2)
             Click(form, "Button1")
             Click(form, "Button1")
             Assert.Equal({"Acme Corner Store", "1 Main St.", "Springfield"}, {Ctl(form, "TextBox2").Text, Ctl(form, "TextBox3").Text, Ctl(form, "TextBox4").Text})
