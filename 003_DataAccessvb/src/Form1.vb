@@ -272,7 +272,7 @@ Partial Public Class Form1
     End Sub
 
     Sub DoIt()
-        Dim cnDatabase As New SqlClient.SqlConnection
+        Dim cnDatabase As New SqlClient.SqlConnection("Server=(local)\NetSDK;DataBase=pubs;Integrated Security=SSPI")
         Dim sqlDa As New SqlClient.SqlDataAdapter
         Dim sqlCmd As New SqlClient.SqlCommand("Select * from Authors", cnDatabase)
         sqlDa.SelectCommand = sqlCmd

@@ -131,6 +131,13 @@ Public Class DataAccessTests
     End Sub
 
     <Fact>
+    Public Sub DoItFillsTheAuthorsWithoutAnException()
+        Using form = Shown()
+            form.DoIt()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Button1BindsTheFirstCustomerToThreeBoxes()
         Using form = Shown()
             Tab(form, 2)
