@@ -18,8 +18,9 @@ Public Class WebForm1
         ' The validators rerun on the server, so this holds even when client-side validation was
         ' skipped.
         If (Page.IsValid) Then
-            ' Both comparisons are exact and case-sensitive.
-            If (UserName.Text = "demo.user@sample.example" And Password.Text = "password") Then
+            ' Both comparisons, with the UserName and Password settings of Web.config, are exact and
+            ' case-sensitive.
+            If (UserName.Text = Configuration.WebConfigurationManager.AppSettings("UserName") And Password.Text = Configuration.WebConfigurationManager.AppSettings("Password")) Then
                 ' Redirect ends the request here.
                 Response.Redirect("Success.aspx")
             Else
