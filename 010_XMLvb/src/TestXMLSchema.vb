@@ -15,6 +15,7 @@ Public Class TestXMLSchema
 
     Dim ds As New DataSet("MyFile")
     Private Sub LoadXMLFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadXMLFile.Click
+        ds.Clear()
         ' Schema loads first so column types come from it rather than being inferred from the
         ' data.
         ds.ReadXmlSchema("../EmployeesSchema.xsd")

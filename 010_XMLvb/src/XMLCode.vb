@@ -94,6 +94,7 @@ Public Class XMLCode
             End If
         End While
         XmlOut.Text = sb.ToString()     'Write the output
+        Reader.Close()
     End Sub
 
     Private Sub XmlTextReaderAttributes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XmlTextReaderAttributes.Click
@@ -142,21 +143,26 @@ Public Class XMLCode
 
         nwindConn = New SqlConnection("database=northwind;server=.\NetSDK;Integrated Security=SSPI")
 
-        nwindConn.Open()        'Open the connection
-        custCMD = New SqlCommand("Select * from customers for XML Auto", nwindConn)     'Create a new instance of a SqlCommand object
+        Try
+            nwindConn.Open()        'Open the connection
+            custCMD = New SqlCommand("Select * from customers for XML Auto", nwindConn)     'Create a new instance of a SqlCommand object
 
-        custReader = custCMD.ExecuteReader()        'Call ExecuteReader to return a DataReader
+            custReader = custCMD.ExecuteReader()        'Call ExecuteReader to return a DataReader
 
-        While custReader.Read()
-            ' FOR XML AUTO returns the XML split over rows of one column, so the rows are written
-            ' back to back to rebuild it. Each customer becomes a "customers" element with its
-            ' columns as attributes, which is the shape the attribute readers expect.
-            Writer.Write(custReader(0))
-        End While
+            While custReader.Read()
+                ' FOR XML AUTO returns the XML split over rows of one column, so the rows are written
+                ' back to back to rebuild it. Each customer becomes a "customers" element with its
+                ' columns as attributes, which is the shape the attribute readers expect.
+                Writer.Write(custReader(0))
+            End While
+            custReader.Close()
 
-        Writer.WriteLine("</TransformedCustomers>")
-        Writer.Flush()
-        Writer.Close()
+            Writer.WriteLine("</TransformedCustomers>")
+            Writer.Flush()
+        Finally
+            nwindConn.Close()
+            Writer.Close()
+        End Try
     End Sub
 
     Private Sub UsingXMLDocument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsingXMLDocument.Click

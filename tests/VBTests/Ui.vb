@@ -16,6 +16,15 @@ Module Ui
         CType(Ctl(form, name), Button).PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' The TCP connections open from this machine to the SQL Server stand-in's port 1433 (hex 0599).
+    ''' A pooled connection that was closed stays open for reuse; one left open makes the next
+    ''' Open start another.
+    ''' </summary>
+    Function SqlConnectionsOpen() As Integer
+        Return File.ReadAllLines("/proc/net/tcp").Skip(1).Select(Function(l) l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).Count(Function(f) f(2).EndsWith(":0599") AndAlso f(3) = "01")
+    End Function
+
     Function Rows(ByVal list As ListView) As String()()
         Return list.Items.Cast(Of ListViewItem)().Select(Function(i) New String() {i.Text, i.SubItems(1).Text}).ToArray()
     End Function

@@ -44,6 +44,9 @@ Public Class XmlCodeTests
     <Fact>
     Public Sub GetXmlDataReaderWritesOneCustomersElementACustomerWithItsColumnsAsAttributes()
         Click(form, "GetXmlDataReader")
+        Dim open = SqlConnectionsOpen()
+        Click(form, "GetXmlDataReader")
+        Assert.Equal(open, SqlConnectionsOpen())
         Dim doc As New XmlDocument()
         doc.Load("CustomerAttributes.xml")
         Dim rows = doc.SelectNodes("/TransformedCustomers/customers").Cast(Of XmlElement)().ToArray()
@@ -60,6 +63,8 @@ Public Class XmlCodeTests
         Dim simple = Output("SimpleXmlTextReader")
         Assert.Equal({"ACMEC", "Acme Corner Store", "Dana Hill"}, simple.Take(3))
         Assert.Equal(companies, Output("XmlTextReaderByNode").Where(Function(l) l <> ""))
+        ' Under Mono, as under Windows, a reader left open refuses this write.
+        File.AppendAllText("Customers.xml", "")
         Assert.StartsWith("ACMECAcme Corner StoreDana Hill1 Main St.Springfield", String.Concat(Output("UsingXMLDocument")))
         Assert.Equal(companies, Output("XPathSelectNodes").Where(Function(l) l <> ""))
     End Sub
@@ -91,6 +96,7 @@ Public Class TestXMLSchemaTests
             File.Delete("NewXmlFile.xml")
             Using form As New XML_vb.TestXMLSchema()
                 form.Show()
+                Click(form, "LoadXMLFile")
                 Click(form, "LoadXMLFile")
                 Dim ds = CType(CType(Ctl(form, "DataGrid1"), DataGrid).DataSource, DataSet)
                 Dim table = ds.Tables("Employee")
