@@ -42,23 +42,26 @@ Partial Public Class Form1
         End With
 
         cnDatabase.Open()
+        Try
+            '  Create a DataReader and fill it from our SQLCommand using the Execute method
+            '  Use CloseConnection, closing the reader also closes the connection
+            Dim dr As SqlDataReader
+            dr = cmdSQL.ExecuteReader(CommandBehavior.CloseConnection)
 
-        '  Create a DataReader and fill it from our SQLCommand using the Execute method
-        '  Use CloseConnection, closing the reader also closes the connection
-        Dim dr As SqlDataReader
-        dr = cmdSQL.ExecuteReader(CommandBehavior.CloseConnection)
-
-        '  Now read the rows back from the data reader
-        Dim sName As String
-        ' Read returns False after the last row, so an empty table leaves the list empty.
-        Do While dr.Read
-            '  Use the indexer on the datareader (get column) to read row values            
-            sName = CStr(dr!au_lname & ", " & dr!au_fname)
-            ' ListBox1 is Sorted, so names appear in alphabetical order whatever order the query
-            ' returns.
-            ListBox1.Items.Add(sName)
-        Loop
-        dr.Close()
+            '  Now read the rows back from the data reader
+            Dim sName As String
+            ' Read returns False after the last row, so an empty table leaves the list empty.
+            Do While dr.Read
+                '  Use the indexer on the datareader (get column) to read row values            
+                sName = CStr(dr!au_lname & ", " & dr!au_fname)
+                ' ListBox1 is Sorted, so names appear in alphabetical order whatever order the query
+                ' returns.
+                ListBox1.Items.Add(sName)
+            Loop
+            dr.Close()
+        Finally
+            cnDatabase.Close()
+        End Try
     End Sub
     
     'Button to use a SqlAdapter to Fill a Dataset
@@ -78,20 +81,22 @@ Partial Public Class Form1
         sqlDA.Fill(dsAuthors, "Authors")
 
         'Loop thru the table and add items to the Listbox
+        CheckedListBox1.Items.Clear()
         Dim row As DataRow
         For Each row In dsAuthors.Tables("Authors").Rows
-            ' Items are not cleared first, so each click appends another copy of every name.
             CheckedListBox1.Items.Add(row("FullName"))
         Next
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        If ListBox1.SelectedIndex = -1 Then Exit Sub
         Label1.Text = "ListBox1_SelectedIndexChanged"
         Label2.Text = CStr(ListBox1.Items(ListBox1.SelectedIndex))
         Label3.Text = CStr(ListBox1.SelectedIndex)
     End Sub
 
     Private Sub CheckedListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckedListBox1.SelectedIndexChanged
+        If CheckedListBox1.SelectedIndex = -1 Then Exit Sub
         Label1.Text = "CheckedListBox1_SelectedIndexChanged"
         Label2.Text = CStr(CheckedListBox1.Items(CheckedListBox1.SelectedIndex))
         Label3.Text = "Checked = " & CStr(CheckedListBox1.GetItemChecked(CheckedListBox1.SelectedIndex))

@@ -41,23 +41,26 @@ Public Class DataAccessTests
     End Sub
 
     <Fact>
-    Public Sub UsingADataSetAppendsFullNamesAndSelectingInEitherListSetsTheLabels()
+    Public Sub UsingADataSetListsFullNamesAndSelectingInEitherListSetsTheLabelsUntilItsButtonRefillsIt()
         Using form = Shown()
             Click(form, "UseDataSet")
             Dim checkedList = CType(Ctl(form, "CheckedListBox1"), CheckedListBox)
             Dim once = Items(checkedList)
             Assert.Contains("Walker, Nora", once)
-            Click(form, "UseDataSet")
-            Assert.Equal(once.Concat(once), Items(checkedList))
 
             checkedList.SetItemChecked(1, True)
             checkedList.SelectedIndex = 1
             Assert.Equal({"CheckedListBox1_SelectedIndexChanged", once(1), "Checked = True"}, Labels(form))
+            ' What a refill's Items.Clear raises where it raises the event at all.
+            checkedList.SelectedIndex = -1
+            Click(form, "UseDataSet")
+            Assert.Equal(once, Items(checkedList))
 
             AuthorNames(form)
             Dim list = CType(Ctl(form, "ListBox1"), ListBox)
             list.SelectedIndex = 2
             Assert.Equal({"ListBox1_SelectedIndexChanged", CStr(list.Items(2)), "2"}, Labels(form))
+            list.SelectedIndex = -1
         End Using
     End Sub
 
