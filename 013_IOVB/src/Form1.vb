@@ -15,8 +15,8 @@ Partial Public Class Form1
 
 	Private Sub ListFolders_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListFolders.Click
 		' This application lists the directories in your Program Files folder
+		ListBox1.Items.Clear()
 		Dim MyFolders() As String = IO.Directory.GetDirectories(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles))
-		' The list is not cleared first, so each click appends the folders again.
 		For Each SomeFolder As String In MyFolders
 			ListBox1.Items.Add(SomeFolder)
 		Next
@@ -46,6 +46,8 @@ Partial Public Class Form1
 
 	Private Sub ReadFromFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReadFromFile.Click
 		ListBox1.Items.Clear()
+		' Before the first Write there is no file, and so nothing to load.
+		If Not IO.File.Exists("C:\List.txt") Then Exit Sub
 		Dim newfile As New IO.StreamReader("C:\List.txt")
 		' Peek returns -1 only at end of stream, so every remaining line, including blank
 		' ones, becomes an item.

@@ -129,6 +129,8 @@ Public Class IOVBTests
             Using form As New IO_VB.Form1()
                 form.Show()
                 Dim list = CType(Ctl(form, "ListBox1"), ListBox)
+                Click(form, "ReadFromFile")
+                Assert.Empty(list.Items)
                 list.Items.AddRange(New Object() {"one", "", "three"})
                 Click(form, "WriteToFile")
                 Assert.Equal("one" & vbLf & vbLf & "three" & vbLf, File.ReadAllText("C:\List.txt").Replace(vbCr, ""))
