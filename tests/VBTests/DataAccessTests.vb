@@ -51,7 +51,7 @@ Public Class DataAccessTests
             checkedList.SetItemChecked(1, True)
             checkedList.SelectedIndex = 1
             Assert.Equal({"CheckedListBox1_SelectedIndexChanged", once(1), "Checked = True"}, Labels(form))
-            ' What a refill's Items.Clear raises where it raises the event at all.
+            ' Deselecting raises the handler with index -1, as a refill's Items.Clear does under Windows.
             checkedList.SelectedIndex = -1
             Click(form, "UseDataSet")
             Assert.Equal(once, Items(checkedList))
