@@ -10,11 +10,8 @@ namespace Day_9_Exercise_2_VB
 		public static void Main(string[] args)
 		{
 			
-			string[] resource = System.IO.Directory.GetFiles(@"C:\");
-			string[] array = resource;
-			for (int i = 0; i < array.Length; i += 1)
+			foreach (string f in System.IO.Directory.GetFiles(@"C:\"))
 			{
-				string f = array[i];
 				Console.WriteLine(f);
 
 				// GetAttributes returns a flags enum, so combined attributes print as a
