@@ -126,7 +126,7 @@ Partial Public Class Form1
         Label3.Text = CStr(DRV("au_id"))
     End Sub
 
-    Private Sub TabControl1_TabIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         ' TabIndex 1 belongs to the "DataGrid Binding" page. Orders and customers are reloaded
         ' each time that page is selected.
         If TabControl1.SelectedTab.TabIndex = 1 Then

@@ -22,7 +22,7 @@ Public Class parentForm
 
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles showChild1.Click
+    Private Sub showChild1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles showChild1.Click
         ' use the local object var to create a child1 object
         Dim childForm As New child1
 
