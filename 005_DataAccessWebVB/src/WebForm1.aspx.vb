@@ -73,7 +73,7 @@ Public Class WebForm1
 
     End Sub
 
-    '(2)Create the sub to load the dropdown list
+    'Create the sub to load the dropdown list
     Sub Load_Customers()
 
         'Create Connection
